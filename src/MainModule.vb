@@ -663,4 +663,82 @@ Module MainModule
             cbo.SelectionStart = selStart - 1
         End If
     End Sub
+    ''' <summary>
+    ''' Job 1: loads the settings1 and settings rows into the globals that frmSettings1 and
+    ''' frmSettings set when they save. Empty values take the defaults that frmSettings1 uses.
+    ''' </summary>
+    Public Sub LoadSettings()
+        FailCount = 100
+        InCount = 100
+        SentCount = 100
+        OutCount = 100
+        AutoReplyCount = 100
+        webTimeout = 5000
+        com = New OleDbCommand("select * from settings1", con)
+        dr = com.ExecuteReader
+        If dr.Read Then
+            DailyCount = Val(dr("smscounter").ToString)
+            ChkPostPaid = dr("ChkPostPaid").ToString = "True"
+            QueueHttpMessage = dr("ChkQueMsg").ToString = "True"
+            ChkPrependCode = dr("PrependCode").ToString = "True"
+            SaveSent = dr("chksavesent").ToString = "True"
+            MaintainIMEI = dr("chkimeicount").ToString = "True"
+            CountryCodes = dr("CountryCode").ToString
+            PhoneLen = dr("PhoneLength").ToString
+            atimeout = Val(dr("ATimeout").ToString)
+            If Val(dr("DisplayMsg").ToString) <> 0 Then
+                OutCount = Val(dr("DisplayMsg").ToString)
+                InCount = OutCount
+                SentCount = OutCount
+                FailCount = OutCount
+                AutoReplyCount = OutCount
+            End If
+            If Val(dr("WebTimeout").ToString) <> 0 Then webTimeout = Val(dr("WebTimeout").ToString)
+        End If
+        dr.Close()
+        com = New OleDbCommand("select * from settings", con)
+        dr = com.ExecuteReader
+        If dr.Read Then
+            URL = dr("URL").ToString
+            UName = dr("UserName").ToString
+            PWord = dr("Password").ToString
+            ResponseAnswer = dr("ResponseAnswer").ToString
+            ThruInternet = dr("ThruInternet").ToString = "True"
+            MobileFormat = dr("MobileFormat").ToString
+            InURL = dr("InURL").ToString
+            InUName = dr("InUserName").ToString
+            InPWord = dr("InPassword").ToString
+            InThruInternet = dr("InThruInternet").ToString = "True"
+            InDelay = Val(dr("InDelay").ToString)
+        End If
+        dr.Close()
+    End Sub
+    ''' <summary>
+    ''' Job 9: puts the failed messages (all, or the one numbered autono) back into outbox as
+    ''' Pending and removes them from notsend.
+    ''' </summary>
+    Public Sub ResendFailed(Optional ByVal autono As Integer = -1)
+        Dim rows As New List(Of Object())
+        com = New OleDbCommand("select AutoNo, MobileNo, Message from notsend where AutoNo=? or ?=-1", con)
+        com.Parameters.AddWithValue("@AutoNo", autono)
+        com.Parameters.AddWithValue("@all", autono)
+        dr = com.ExecuteReader
+        While dr.Read
+            rows.Add(New Object() {dr(0), dr(1).ToString, dr(2).ToString})
+        End While
+        dr.Close()
+        For Each row As Object() In rows
+            SyncLock GNo
+                com1 = New OleDbCommand("insert into outbox values(?,?,?,?,'Any',0,'Pending',0)", con1)
+                com1.Parameters.AddWithValue("@AutoNo", FindNextANo("outbox"))
+                com1.Parameters.AddWithValue("@MobileNo", row(1))
+                com1.Parameters.AddWithValue("@Message", row(2))
+                com1.Parameters.AddWithValue("@CreatedDtTime", CStr(Now))
+                com1.ExecuteNonQuery()
+            End SyncLock
+            com = New OleDbCommand("delete from notsend where AutoNo=?", con)
+            com.Parameters.AddWithValue("@AutoNo", row(0))
+            com.ExecuteNonQuery()
+        Next
+    End Sub
 End Module

@@ -1,0 +1,4 @@
+Public Class AutoReply
+    Public Sub Reply()
+    End Sub
+End Class

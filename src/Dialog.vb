@@ -1,0 +1,3 @@
+Public Class Dialog
+    Inherits System.Windows.Forms.Form
+End Class

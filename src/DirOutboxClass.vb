@@ -1,0 +1,2 @@
+Public Class DirOutboxClass
+End Class

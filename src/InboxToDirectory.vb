@@ -1,0 +1,2 @@
+Public Class InboxToDirectory
+End Class

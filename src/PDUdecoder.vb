@@ -1,0 +1,2 @@
+Public Class PDUdecoder
+End Class

@@ -1,0 +1,4 @@
+Public Class ReadInbox
+    Public Sub ReadData()
+    End Sub
+End Class

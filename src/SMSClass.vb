@@ -1,0 +1,2 @@
+Public Class SMSClass
+End Class

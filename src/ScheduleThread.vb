@@ -1,0 +1,4 @@
+Public Class ScheduleThread
+    Public Sub Schedule()
+    End Sub
+End Class

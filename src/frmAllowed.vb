@@ -1,0 +1,3 @@
+Public Class frmAllowed
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmAllowedSetting
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmAutoReplySettings
+    Inherits System.Windows.Forms.Form
+End Class

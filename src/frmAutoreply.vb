@@ -1,0 +1,3 @@
+Public Class frmAutoreply
+    Inherits System.Windows.Forms.Form
+End Class

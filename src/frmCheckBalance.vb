@@ -1,0 +1,3 @@
+Public Class frmCheckBalance
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmCompose
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmContact
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmDeleteFromSIM
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmDetectDevices
+    Inherits System.Windows.Forms.Form
+End Class

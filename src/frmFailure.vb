@@ -1,0 +1,3 @@
+Public Class frmFailure
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmForward
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmForwardAllowed
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmForwardAllowedSetting
+    Inherits System.Windows.Forms.Form
+End Class

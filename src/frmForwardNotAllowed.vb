@@ -1,0 +1,3 @@
+Public Class frmForwardNotAllowed
+    Inherits System.Windows.Forms.Form
+End Class

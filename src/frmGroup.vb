@@ -1,0 +1,3 @@
+Public Class frmGroup
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmHttpSettings
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmIMEIDetail
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmInbox
+    Inherits System.Windows.Forms.Form
+End Class

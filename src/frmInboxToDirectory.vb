@@ -1,0 +1,3 @@
+Public Class frmInboxToDirectory
+    Inherits System.Windows.Forms.Form
+End Class

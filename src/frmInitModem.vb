@@ -1,0 +1,3 @@
+Public Class frmInitModem
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmKeyword
+    Inherits System.Windows.Forms.Form
+End Class

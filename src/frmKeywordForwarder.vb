@@ -1,0 +1,3 @@
+Public Class frmKeywordForwarder
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmNotAllowed
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmOutbox
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmOutboxDirectory
+    Inherits System.Windows.Forms.Form
+End Class

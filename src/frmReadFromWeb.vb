@@ -1,0 +1,3 @@
+Public Class frmReadFromWeb
+    Inherits System.Windows.Forms.Form
+End Class

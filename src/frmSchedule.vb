@@ -1,0 +1,3 @@
+Public Class frmSchedule
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSent
+    Inherits System.Windows.Forms.Form
+End Class

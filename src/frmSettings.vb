@@ -1,0 +1,3 @@
+Public Class frmSettings
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSimCardMap
+    Inherits System.Windows.Forms.Form
+End Class

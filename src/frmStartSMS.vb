@@ -1,0 +1,3 @@
+Public Class frmStartSMS
+    Inherits System.Windows.Forms.Form
+End Class

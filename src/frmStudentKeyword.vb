@@ -1,0 +1,3 @@
+Public Class frmStudentKeyword
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSubCategory
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmSubCategoryInfo
+    Inherits System.Windows.Forms.Form
+End Class

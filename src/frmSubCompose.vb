@@ -1,0 +1,3 @@
+Public Class frmSubCompose
+    Inherits System.Windows.Forms.Form
+End Class

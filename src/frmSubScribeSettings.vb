@@ -1,0 +1,3 @@
+Public Class frmSubScribeSettings
+    Inherits System.Windows.Forms.Form
+End Class

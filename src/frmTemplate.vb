@@ -1,0 +1,3 @@
+Public Class frmTemplate
+    Inherits System.Windows.Forms.Form
+End Class

@@ -1,0 +1,3 @@
+Public Class frmUserManagement
+    Inherits System.Windows.Forms.Form
+End Class
