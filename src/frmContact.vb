@@ -1,3 +1,7 @@
 Public Class frmContact
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Contacts", "contacts", "ContactName", "MobileNo", "GroupName=groups")
+    End Sub
 End Class

@@ -1,3 +1,7 @@
 Public Class frmGroup
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Groups", "groups", "GroupName")
+    End Sub
 End Class

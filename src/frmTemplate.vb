@@ -1,3 +1,7 @@
 Public Class frmTemplate
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Templates", "template", "Message")
+    End Sub
 End Class
