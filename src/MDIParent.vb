@@ -493,6 +493,7 @@ Partial Public Class MDIParent
         WebReadFlag = True
         InboxDirFlag = True
         QueueFlag = True
+        StopHttp()
         StatusCheckFlag = True
         Timer1.Stop()
         con.Close()

@@ -1,3 +1,7 @@
 Public Class frmUserManagement
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("User Management", "httpusers", "UserName", "Password")
+    End Sub
 End Class
