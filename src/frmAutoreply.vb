@@ -1,3 +1,7 @@
 Public Class frmAutoreply
-    Inherits System.Windows.Forms.Form
+    Inherits frmFolder
+
+    Public Sub New()
+        MyBase.New("Auto Reply Entries", "AutoreplyDetails", AutoReplyCount)
+    End Sub
 End Class

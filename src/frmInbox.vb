@@ -1,3 +1,7 @@
 Public Class frmInbox
-    Inherits System.Windows.Forms.Form
+    Inherits frmFolder
+
+    Public Sub New()
+        MyBase.New("Inbox", "Received", InCount)
+    End Sub
 End Class

@@ -1,3 +1,7 @@
 Public Class frmOutbox
-    Inherits System.Windows.Forms.Form
+    Inherits frmFolder
+
+    Public Sub New()
+        MyBase.New("Outbox", "outbox", OutCount)
+    End Sub
 End Class

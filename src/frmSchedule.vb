@@ -1,3 +1,7 @@
 Public Class frmSchedule
-    Inherits System.Windows.Forms.Form
+    Inherits frmFolder
+
+    Public Sub New()
+        MyBase.New("Schedule Entries", "schedulesms", OutCount)
+    End Sub
 End Class

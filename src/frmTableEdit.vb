@@ -77,24 +77,7 @@ Public Class frmTableEdit
     End Sub
 
     Protected Sub FillList()
-        Try
-            lsvrecords.Clear()
-            com = New OleDbCommand("select * from " & Table & " order by AutoNo desc", con)
-            dr = com.ExecuteReader
-            For i As Integer = 0 To dr.FieldCount - 1
-                lsvrecords.Columns.Add(dr.GetName(i), 150)
-            Next
-            While dr.Read
-                Dim li As New ListViewItem(dr(0).ToString)
-                For i As Integer = 1 To dr.FieldCount - 1
-                    li.SubItems.Add(dr(i).ToString)
-                Next
-                lsvrecords.Items.Add(li)
-            End While
-            dr.Close()
-        Catch ex As Exception
-            MsgBox(ex.Message & ControlChars.CrLf & ex.StackTrace, MsgBoxStyle.OkOnly, "Error")
-        End Try
+        frmFolder.Fill(lsvrecords, "select * from " & Table & " order by AutoNo desc")
     End Sub
 
     Private Sub frmTableEdit_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
