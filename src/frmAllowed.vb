@@ -1,3 +1,7 @@
 Public Class frmAllowed
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Allowed Users", "allowed", "MobileNo", "UserName")
+    End Sub
 End Class

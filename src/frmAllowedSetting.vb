@@ -1,3 +1,7 @@
 Public Class frmAllowedSetting
-    Inherits System.Windows.Forms.Form
+    Inherits frmRowSettings
+
+    Public Sub New()
+        MyBase.New("Allowed Setting", "allowedsetting", "?AllowedOnly", "?BlockNotAllowed")
+    End Sub
 End Class

@@ -1,3 +1,7 @@
 Public Class frmAutoReplySettings
-    Inherits System.Windows.Forms.Form
+    Inherits frmRowSettings
+
+    Public Sub New()
+        MyBase.New("AutoReply Settings", "autoreplysettings", "DefaultReply")
+    End Sub
 End Class

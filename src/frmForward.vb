@@ -1,3 +1,7 @@
 Public Class frmForward
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Mobile Forwarder", "forward", "MobileNo", "ForwardTo")
+    End Sub
 End Class

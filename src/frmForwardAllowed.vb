@@ -1,3 +1,7 @@
 Public Class frmForwardAllowed
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Forward Allowed Users", "forwardallowed", "MobileNo", "UserName")
+    End Sub
 End Class

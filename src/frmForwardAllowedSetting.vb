@@ -1,3 +1,7 @@
 Public Class frmForwardAllowedSetting
-    Inherits System.Windows.Forms.Form
+    Inherits frmRowSettings
+
+    Public Sub New()
+        MyBase.New("Forward Allowed Setting", "forwardallowedsetting", "?AllowedOnly", "?BlockNotAllowed")
+    End Sub
 End Class

@@ -1,3 +1,7 @@
 Public Class frmForwardNotAllowed
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Forward Not Allowed Users", "forwardnotallowed", "MobileNo", "UserName")
+    End Sub
 End Class

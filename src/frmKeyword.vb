@@ -1,3 +1,7 @@
 Public Class frmKeyword
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Keywords", "keyword", "Keyword", "Reply")
+    End Sub
 End Class

@@ -1,3 +1,7 @@
 Public Class frmKeywordForwarder
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Keyword Forwarder", "keywordforward", "Keyword", "ForwardTo")
+    End Sub
 End Class

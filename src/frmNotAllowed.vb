@@ -1,3 +1,7 @@
 Public Class frmNotAllowed
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Not Allowed Users", "notallowed", "MobileNo", "UserName")
+    End Sub
 End Class

@@ -1,3 +1,7 @@
 Public Class frmStudentKeyword
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Mobile Keywords", "studentkeyword", "Keyword", "MobileNo", "Reply")
+    End Sub
 End Class

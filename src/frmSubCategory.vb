@@ -1,3 +1,7 @@
 Public Class frmSubCategory
-    Inherits System.Windows.Forms.Form
+    Inherits frmTableEdit
+
+    Public Sub New()
+        MyBase.New("Categories", "subcategory", "Category")
+    End Sub
 End Class
