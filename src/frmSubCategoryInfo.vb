@@ -16,6 +16,7 @@ Public Class frmSubCategoryInfo
         lsvsubscriber.Columns.Add("MobileNo", 150)
         lsvsubscriber.Columns.Add("CreatedDtTime", 180)
         Controls.AddRange(New Control() {lsvsubscriber, cmbcategory, cmddelete})
+        Size = New Size(460, 360)
         FillCategories(cmbcategory)
     End Sub
 
