@@ -46,7 +46,11 @@ Public Module UI
                     err = ex
                 Finally
                     timer.Stop()
-                    If mdi IsNot Nothing Then mdi.Dispose()
+                    ' Exit stops every worker by its flag, so none runs on into the next test.
+                    If mdi IsNot Nothing Then
+                        mdi.mnuexit.PerformClick()
+                        mdi.Dispose()
+                    End If
                 End Try
             End Sub)
         t.SetApartmentState(ApartmentState.STA)
