@@ -49,6 +49,7 @@ Partial Public Class MDIParent
             ObjMDI = Me
             Connect()
             LoadSettings()
+            isRegisteredUser = ReadRegistration()
             RefreshCaption()
             Timer1.Start()
             mnustopsch.Enabled = False
@@ -474,6 +475,18 @@ Partial Public Class MDIParent
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.OkOnly, "Error")
         End Try
+    End Sub
+
+    Private Sub mnuregister_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuregister.Click
+        Dia = New Dialog
+        Dia.ShowDialog()
+    End Sub
+
+    Private Sub mnuunregister_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuunregister.Click
+        If MsgBox("Really want to unregister?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "UnRegister") = MsgBoxResult.Yes Then
+            RemoveRegistration()
+            StatusStrip.Items(0).Text = "Unregistered"
+        End If
     End Sub
 
     Private Sub mnuaboutus_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuaboutus.Click
