@@ -261,7 +261,7 @@ Partial Class MDIParent
         Me.mnuinboxtodir.Name = "mnuinboxtodir"
         Me.mnuinboxtodir.Size = New System.Drawing.Size(223, 22)
         Me.mnuinboxtodir.Text = "Inbox To Directory"
-        Me.mnuinboxtodir.Visible = True
+        Me.mnuinboxtodir.Visible = False
         '
         'mnudeletesms
         '
