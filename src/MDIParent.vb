@@ -61,6 +61,7 @@ Partial Public Class MDIParent
             StopResend.Enabled = False
             If AutoStart Then
                 mnustartsch_Click(sender, e)
+                SMSClass.StartChannels()
             End If
         Catch ex As Exception
             MsgBox(ex.Message & ControlChars.CrLf & ex.StackTrace, MsgBoxStyle.OkOnly, "Error")
@@ -494,6 +495,7 @@ Partial Public Class MDIParent
         InboxDirFlag = True
         QueueFlag = True
         StatusCheckFlag = True
+        SMSClass.StopChannels()
         Timer1.Stop()
         con.Close()
         con1.Close()

@@ -1,3 +1,14 @@
+''' <summary>
+''' Job 13: deletes the messages stored on a running channel's SIM.
+''' </summary>
 Public Class frmDeleteFromSIM
-    Inherits System.Windows.Forms.Form
+    Inherits frmModemTool
+
+    Public Sub New()
+        MyBase.New("Delete From SIM", "", "", "Delete")
+    End Sub
+
+    Protected Overrides Function Act(ByVal channel As SMSClass, ByVal input As String) As String
+        Return channel.ReadSIM(False) & " message(s) deleted from the SIM."
+    End Function
 End Class
