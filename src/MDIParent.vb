@@ -62,6 +62,7 @@ Partial Public Class MDIParent
             StopResend.Enabled = False
             If AutoStart Then
                 mnustartsch_Click(sender, e)
+                SMSClass.StartChannels()
             End If
         Catch ex As Exception
             MsgBox(ex.Message & ControlChars.CrLf & ex.StackTrace, MsgBoxStyle.OkOnly, "Error")
@@ -508,6 +509,7 @@ Partial Public Class MDIParent
         QueueFlag = True
         StopHttp()
         StatusCheckFlag = True
+        SMSClass.StopChannels()
         Timer1.Stop()
         con.Close()
         con1.Close()
