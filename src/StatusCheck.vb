@@ -93,7 +93,7 @@ Public Class StatusCheck
                             End If
                         End If
                     Catch ex As Exception
-                        SMSLog(1) = SMSLog(1).Insert(0, "Exception in StatusCheck: " & ex.Message & ex.StackTrace)
+                        SMSLog(1) = (SMSLog(1) & "").Insert(0, "Exception in StatusCheck: " & ex.Message & ex.StackTrace)
                     End Try
 
                     ' The flag is checked after every line, so a stop request ends the pass
