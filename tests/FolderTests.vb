@@ -100,7 +100,7 @@ Public Class FolderTests
         UI.Run(Sub(mdi)
                    UI.Scalar("insert into sent values (5,'9001','a','x','Web','Web','Pending'), (6,'9002','b','x','Web','Web','Pending')")
                    Dim report As String = Path.GetTempFileName()
-                   File.WriteAllText(report, "Date Time Id Mobile Sender Ref MsgId Status" & vbLf & "d t 1 9001 S R 5(a) 2" & vbLf & "d t 2   9002 S R 6(b) 1" & vbLf)
+                   File.WriteAllText(report, "Date Time Id Mobile Sender Ref MsgId Status" & vbLf & "d t 1 9001 S R 5(a) 2" & vbLf & "a bad line" & vbLf & "d t 2   9002 S R 6(b) 1" & vbLf)
                    mdi.senttool.PerformClick()
                    Dim f As frmSent = UI.Child(Of frmSent)(mdi)
                    f.CheckStatus(report)
