@@ -213,6 +213,8 @@ Public Class frmSettings1
             ChkPostPaid = ChkPostPaidCounter.Checked
             QueueHttpMessage = chkQueueMessage.Checked
             ChkPrependCode = chkPreCntrycode.Checked
+            SaveSent = chksavesent.Checked
+            MaintainIMEI = chkimeicount.Checked
             CountryCodes = txtCountryCode.Text
             PhoneLen = txtPhoneLen.Text
             ' One display count sets the size of all five message lists.

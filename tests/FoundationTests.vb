@@ -41,10 +41,12 @@ Public Class FoundationTests
                    f.chkPreCntrycode.Checked = True
                    UI.Ctl(Of TextBox)(f, "txtCountryCode").Text = "44"
                    f.cmbDisplyMsg.Text = "50"
+                   UI.Ctl(Of CheckBox)(f, "chksavesent").Checked = False
                    f.savetool1.PerformClick()
                    Assert.Contains("Record Saved.", UI.Messages)
                    Assert.Equal(7, DailyCount)
                    Assert.Equal(50, OutCount)
+                   Assert.False(SaveSent)
                    f.Close()
                    mdi.mnusetting.PerformClick()
                    f = UI.Child(Of frmSettings1)(mdi)
