@@ -3,14 +3,6 @@
 ''' </summary>
 Public Class AutoReplyTests
 
-    Private Shared Sub Add(ByVal f As frmTableEdit, ByVal ParamArray values() As String)
-        f.addtool1.PerformClick()
-        For i As Integer = 0 To values.Length - 1 Step 2
-            UI.Ctl(Of Control)(f, "txt" & values(i)).Text = values(i + 1)
-        Next
-        f.savetool1.PerformClick()
-    End Sub
-
     Private Shared Sub Received(ByVal mobile As String, ByVal text As String, Optional ByVal minutesAgo As Integer = 0)
         UI.Scalar("insert into Received select ifnull(max(AutoNo),0)+1,'" & mobile & "','" & text & "','" & CStr(Now.AddMinutes(-minutesAgo)) & "','Any','','New' from Received")
     End Sub
@@ -32,12 +24,12 @@ Public Class AutoReplyTests
         UI.Run(Sub(mdi)
                    mdi.mnukeyword.PerformClick()
                    Dim k As frmKeyword = UI.Child(Of frmKeyword)(mdi)
-                   Add(k, "Keyword", "FEES", "Reply", " ")
+                   UI.AddRow(k, "Keyword", "FEES", "Reply", " ")
                    Assert.Contains("Please Enter Reply.", UI.Messages)
                    k.canceltool1.PerformClick()
-                   Add(k, "Keyword", "FEES", "Reply", "Fees are 100")
+                   UI.AddRow(k, "Keyword", "FEES", "Reply", "Fees are 100")
                    mdi.StudentKeywordsToolStripMenuItem.PerformClick()
-                   Add(UI.Child(Of frmStudentKeyword)(mdi), "Keyword", "fees", "MobileNo", "222", "Reply", "You owe 5")
+                   UI.AddRow(UI.Child(Of frmStudentKeyword)(mdi), "Keyword", "fees", "MobileNo", "222", "Reply", "You owe 5")
                    mdi.mnuautoreplysetting.PerformClick()
                    Dim s As frmAutoReplySettings = UI.Child(Of frmAutoReplySettings)(mdi)
                    UI.Ctl(Of TextBox)(s, "txtDefaultReply").Text = "Thanks"
@@ -66,9 +58,9 @@ Public Class AutoReplyTests
                    UI.Scalar("insert into notallowedmessage (message) values ('Not for you')")
                    UI.Scalar("update autoreplysettings set DefaultReply='Hi'")
                    mdi.mnuallowed.PerformClick()
-                   Add(UI.Child(Of frmAllowed)(mdi), "MobileNo", "111", "UserName", "Ann")
+                   UI.AddRow(UI.Child(Of frmAllowed)(mdi), "MobileNo", "111", "UserName", "Ann")
                    mdi.mnunotallowed.PerformClick()
-                   Add(UI.Child(Of frmNotAllowed)(mdi), "MobileNo", "222", "UserName", "Bob")
+                   UI.AddRow(UI.Child(Of frmNotAllowed)(mdi), "MobileNo", "222", "UserName", "Bob")
                    mdi.mnuallowedsetting.PerformClick()
                    Dim s As frmAllowedSetting = UI.Child(Of frmAllowedSetting)(mdi)
                    UI.Ctl(Of CheckBox)(s, "txtAllowedOnly").Checked = True
@@ -97,11 +89,11 @@ Public Class AutoReplyTests
     Public Sub ForwarderByNumberAndKeywordSubjectToBlocking()
         UI.Run(Sub(mdi)
                    mdi.mnumobileforward.PerformClick()
-                   Add(UI.Child(Of frmForward)(mdi), "MobileNo", "111", "ForwardTo", "501, 502")
+                   UI.AddRow(UI.Child(Of frmForward)(mdi), "MobileNo", "111", "ForwardTo", "501, 502")
                    mdi.mnukeywordforward.PerformClick()
-                   Add(UI.Child(Of frmKeywordForwarder)(mdi), "Keyword", "ALERT", "ForwardTo", "503")
+                   UI.AddRow(UI.Child(Of frmKeywordForwarder)(mdi), "Keyword", "ALERT", "ForwardTo", "503")
                    mdi.mnuforwardnotallowed.PerformClick()
-                   Add(UI.Child(Of frmForwardNotAllowed)(mdi), "MobileNo", "222", "UserName", "Bob")
+                   UI.AddRow(UI.Child(Of frmForwardNotAllowed)(mdi), "MobileNo", "222", "UserName", "Bob")
                    mdi.mnuforwardallowedsetting.PerformClick()
                    Dim s As frmForwardAllowedSetting = UI.Child(Of frmForwardAllowedSetting)(mdi)
                    UI.Ctl(Of CheckBox)(s, "txtBlockNotAllowed").Checked = True
@@ -124,7 +116,7 @@ Public Class AutoReplyTests
     Public Sub SubscribeAndUnsubscribeBySms()
         UI.Run(Sub(mdi)
                    mdi.mnucategory.PerformClick()
-                   Add(UI.Child(Of frmSubCategory)(mdi), "Category", "news")
+                   UI.AddRow(UI.Child(Of frmSubCategory)(mdi), "Category", "news")
                    mdi.mnusubsetting.PerformClick()
                    Dim s As frmSubScribeSettings = UI.Child(Of frmSubScribeSettings)(mdi)
                    UI.Ctl(Of TextBox)(s, "txtSubReply").Text = "Subscribed"

@@ -3,27 +3,19 @@
 ''' </summary>
 Public Class ContactTests
 
-    Private Shared Sub Add(ByVal f As frmTableEdit, ByVal ParamArray values() As String)
-        f.addtool1.PerformClick()
-        For i As Integer = 0 To values.Length - 1 Step 2
-            UI.Ctl(Of Control)(f, "txt" & values(i)).Text = values(i + 1)
-        Next
-        f.savetool1.PerformClick()
-    End Sub
-
     <Fact>
     Public Sub GroupsAndContactsAddEditDelete()
         UI.Run(Sub(mdi)
                    mdi.grouptool.PerformClick()
                    Dim g As frmGroup = UI.Child(Of frmGroup)(mdi)
-                   Add(g, "GroupName", "Friends")
-                   Add(g, "GroupName", "Staff")
+                   UI.AddRow(g, "GroupName", "Friends")
+                   UI.AddRow(g, "GroupName", "Staff")
                    Assert.Equal(2, g.lsvrecords.Items.Count)
                    Assert.Equal("Staff", g.lsvrecords.Items(0).SubItems(1).Text)
                    mdi.cmdcontact.PerformClick()
                    Dim c As frmContact = UI.Child(Of frmContact)(mdi)
-                   Add(c, "ContactName", "Ann", "MobileNo", "9000000001", "GroupName", "Friends")
-                   Add(c, "ContactName", "Bob", "MobileNo", "9000000002", "GroupName", "Staff")
+                   UI.AddRow(c, "ContactName", "Ann", "MobileNo", "9000000001", "GroupName", "Friends")
+                   UI.AddRow(c, "ContactName", "Bob", "MobileNo", "9000000002", "GroupName", "Staff")
                    Assert.Equal(2, UI.Count("contacts"))
                    c.lsvrecords.Items(0).Selected = True
                    c.edittool1.PerformClick()
@@ -42,10 +34,10 @@ Public Class ContactTests
         UI.Run(Sub(mdi)
                    mdi.mnutemplate.PerformClick()
                    Dim t As frmTemplate = UI.Child(Of frmTemplate)(mdi)
-                   Add(t, "Message", "  ")
+                   UI.AddRow(t, "Message", "  ")
                    Assert.Contains("Please Enter Message.", UI.Messages)
                    Assert.Equal(0, UI.Count("template"))
-                   Add(t, "Message", "Happy new year")
+                   UI.AddRow(t, "Message", "Happy new year")
                    Assert.Equal(1, UI.Count("template"))
                End Sub)
     End Sub

@@ -84,12 +84,7 @@ Public Class GatewayTests
                    Queue("web", "111,222" & vbLf & "first bunch", "333" & vbLf & "second bunch")
                    mdi.manualinboxwebtool.PerformClick()
                    Dim f As frmReadFromWeb = UI.Child(Of frmReadFromWeb)(mdi)
-                   f.addtool1.PerformClick()
-                   Dim values() As String = {"imeino", "IMEI1", "username", "demo", "password", "secret", "fetchsize", "5", "queuesize", "100", "webdelay", "200", "queuedelay", "200", "channel", "Any", "priority", "2"}
-                   For i As Integer = 0 To values.Length - 1 Step 2
-                       UI.Ctl(Of TextBox)(f, "txt" & values(i)).Text = values(i + 1)
-                   Next
-                   f.savetool1.PerformClick()
+                   UI.AddRow(f, "imeino", "IMEI1", "username", "demo", "password", "secret", "fetchsize", "5", "queuesize", "100", "webdelay", "200", "queuedelay", "200", "channel", "Any", "priority", "2")
                    f.lsvrecords.Items(0).Selected = True
                    f.starttool.PerformClick()
                    Assert.True(UI.WaitFor(Function() UI.Count("outbox") = 3))

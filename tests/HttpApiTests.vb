@@ -9,10 +9,7 @@ Public Class HttpApiTests
     Private Shared Function StartApi(ByVal mdi As MDIParent) As String
         mdi.UserManagementToolStripMenuItem.PerformClick()
         Dim u As frmUserManagement = UI.Child(Of frmUserManagement)(mdi)
-        u.addtool1.PerformClick()
-        UI.Ctl(Of TextBox)(u, "txtUserName").Text = "ann"
-        UI.Ctl(Of TextBox)(u, "txtPassword").Text = "secret"
-        u.savetool1.PerformClick()
+        UI.AddRow(u, "UserName", "ann", "Password", "secret")
         Dim t As New TcpListener(IPAddress.Loopback, 0)
         t.Start()
         Dim port As Integer = CType(t.LocalEndpoint, IPEndPoint).Port

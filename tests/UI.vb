@@ -125,6 +125,17 @@ Public Module UI
     End Function
 
     ''' <summary>
+    ''' Adds a row through a table-editing form: New, the named fields' values, Save.
+    ''' </summary>
+    Public Sub AddRow(ByVal f As frmTableEdit, ByVal ParamArray values() As String)
+        f.addtool1.PerformClick()
+        For i As Integer = 0 To values.Length - 1 Step 2
+            Ctl(Of Control)(f, "txt" & values(i)).Text = values(i + 1)
+        Next
+        f.savetool1.PerformClick()
+    End Sub
+
+    ''' <summary>
     ''' The MDI child of the given type that the last click opened.
     ''' </summary>
     Public Function Child(Of T As Form)(ByVal mdi As MDIParent) As T
