@@ -481,6 +481,7 @@ Partial Public Class MDIParent
     Private Sub mnuregister_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuregister.Click
         Dia = New Dialog
         Dia.ShowDialog()
+        Dia.Dispose()
     End Sub
 
     Private Sub mnuunregister_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuunregister.Click

@@ -94,6 +94,7 @@ Public Class DirectoryTests
                                       End Sub
                    t.Start()
                    mdi.mnuregister.PerformClick()
+                   Assert.True(Dia.IsDisposed)
                    Assert.Single(UI.Messages)
                    Assert.NotEqual("VALID", UI.Messages(0))
                    Assert.False(isRegisteredUser)

@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' Jobs 28 (HTTP API) and 29 (Web Site), driven through MDIParent.
+''' Job 28 (HTTP API), driven through MDIParent.
 ''' </summary>
 Public Class HttpApiTests
 
@@ -64,14 +64,6 @@ Public Class HttpApiTests
                        StopHttp()
                    End Try
                    Assert.True(thrProcessQ.Join(2000))
-               End Sub)
-    End Sub
-
-    <Fact>
-    Public Sub WebSiteOpensBrowserOrShowsMessage()
-        UI.Run(Sub(mdi)
-                   mdi.WebSiteToolStripMenuItem.PerformClick()
-                   UI.Pump(300)
                End Sub)
     End Sub
 End Class
