@@ -457,17 +457,21 @@ Module MainModule
                     End If
                 End If
             Catch ex As Exception
-                If mobstr.Contains(",") Then
-                    strarr = Split(mobstr, ",")
-                    For c = 0 To UBound(strarr, 1)
+                ' A reply that held ResponseAnswer means the gateway took the message, so it is not
+                ' logged as failed when only the sent row could not be stored.
+                If respstr Is Nothing OrElse Not respstr.Contains(ResponseAnswer) Then
+                    If mobstr.Contains(",") Then
+                        strarr = Split(mobstr, ",")
+                        For c = 0 To UBound(strarr, 1)
+                            mno = FindNextANo("notsend")
+                            com = New OleDbCommand("insert into notsend values (" & mno & ",'" & Rep(strarr(c)) & "','" & Rep(message) & "','" & Now & "','" & "Web" & "','Web') ", con)
+                            com.ExecuteNonQuery()
+                        Next
+                    Else
                         mno = FindNextANo("notsend")
-                        com = New OleDbCommand("insert into notsend values (" & mno & ",'" & Rep(strarr(c)) & "','" & Rep(message) & "','" & Now & "','" & "Web" & "','Web') ", con)
+                        com = New OleDbCommand("insert into notsend values (" & mno & ",'" & Rep(mobstr) & "','" & Rep(message) & "','" & Now & "','" & "Web" & "','Web') ", con)
                         com.ExecuteNonQuery()
-                    Next
-                Else
-                    mno = FindNextANo("notsend")
-                    com = New OleDbCommand("insert into notsend values (" & mno & ",'" & Rep(mobstr) & "','" & Rep(message) & "','" & Now & "','" & "Web" & "','Web') ", con)
-                    com.ExecuteNonQuery()
+                    End If
                 End If
             End Try
         End If
@@ -561,6 +565,7 @@ Module MainModule
     ''' Pending, with prior as its priority, for the modem threads to send.
     ''' </summary>
     Public Sub GenerateSimple(ByVal mobile As String, ByVal message As String, ByVal prior As Integer)
+        Dim mobstr As String
         If ThruInternet Then
             ' The "International" format always uses Add91, whatever CountryCodes holds.
             If MobileFormat = "International" Then
@@ -575,6 +580,7 @@ Module MainModule
             ' a second caller in.
             SyncLock GNo
 
+                trans = Nothing
                 Try
                     trans = con1.BeginTransaction(IsolationLevel.ReadCommitted)
                     mno = FindNextANo("outbox")
@@ -582,7 +588,8 @@ Module MainModule
                     com1.ExecuteNonQuery()
                     trans.Commit()
                 Catch ex As Exception
-                    trans.Rollback()
+                    If trans IsNot Nothing Then trans.Rollback()
+                    Throw
                 End Try
             End SyncLock
         End If

@@ -17,7 +17,7 @@ Public Class StatusCheck
     ''' Constructor 
     ''' </summary>
     Public Sub New(ByVal StatusFilepath As String)
-        ' The connection stays open for the object's lifetime and serves every query of the check.
+        ' The connection stays open until the check ends and serves every query of it.
         If tcon1.State = ConnectionState.Open Then tcon1.Close()
         tcon1.Open()
         txtfilepath = StatusFilepath
@@ -88,7 +88,10 @@ Public Class StatusCheck
                                         trans2.Commit()
                                     Catch ex As Exception
                                         trans2.Rollback()
+                                        SMSLog(1) = (SMSLog(1) & "").Insert(0, "Exception in StatusCheck: " & ex.Message & ex.StackTrace)
                                     End Try
+                                Else
+                                    tdr1.Close()
                                 End If
                             End If
                         End If
@@ -99,7 +102,7 @@ Public Class StatusCheck
                     ' The flag is checked after every line, so a stop request ends the pass
                     ' mid-file.
                     Threading.Thread.Sleep(500)
-                    If StatusCheckFlag = True Then Exit Sub
+                    If StatusCheckFlag = True Then Exit While
                 Next
 
                 StatusCheckFlag = True
@@ -112,6 +115,7 @@ Public Class StatusCheck
                 If StatusCheckFlag = True Then Exit While
             End Try
         End While
+        tcon1.Close()
     End Sub
 
 End Class

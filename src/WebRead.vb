@@ -112,15 +112,20 @@ Public Class WebRead
                                 ' locking it can take the same id in between.
                                 SyncLock GNo
                                     trans = con1.BeginTransaction(IsolationLevel.ReadCommitted)
-                                    newmessageID = FindNextANo("outbox")
-                                    tcom1 = New OleDbCommand("insert into outbox values(" & newmessageID & ",?,?,'" & Now & "',?," & priority & ",'Pending',0) ", con1, trans)
-                                    ' OLE DB binds ? by position, so these must stay in mobileno,
-                                    ' message, channel order.
-                                    tcom1.Parameters.AddWithValue("@mobileno", mob)
-                                    tcom1.Parameters.AddWithValue("@message", messtr)
-                                    tcom1.Parameters.AddWithValue("@channel", channel)
-                                    tcom1.ExecuteNonQuery()
-                                    trans.Commit()
+                                    Try
+                                        newmessageID = FindNextANo("outbox")
+                                        tcom1 = New OleDbCommand("insert into outbox values(" & newmessageID & ",?,?,'" & Now & "',?," & priority & ",'Pending',0) ", con1, trans)
+                                        ' OLE DB binds ? by position, so these must stay in mobileno,
+                                        ' message, channel order.
+                                        tcom1.Parameters.AddWithValue("@mobileno", mob)
+                                        tcom1.Parameters.AddWithValue("@message", messtr)
+                                        tcom1.Parameters.AddWithValue("@channel", channel)
+                                        tcom1.ExecuteNonQuery()
+                                        trans.Commit()
+                                    Catch
+                                        trans.Rollback()
+                                        Throw
+                                    End Try
                                 End SyncLock
 
                             Next
@@ -139,10 +144,12 @@ Public Class WebRead
             Catch ex As Exception
                 ' After an error the loop retries at once with no delay, unless WebReadFlag is
                 ' set.
+                If response IsNot Nothing Then response.Close()
                 MsgBox(ex.ToString & ex.StackTrace)
                 If WebReadFlag = True Then Exit While
             End Try
         End While
+        tcon1.Close()
     End Sub
 
 

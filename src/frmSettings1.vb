@@ -120,11 +120,12 @@ Public Class frmSettings1
                 Else
                     cmbDisplyMsg.Text = 100
                 End If
-                ' Checked starts False, so a stored False raises no CheckedChanged. The country
-                ' code and length boxes then stay enabled.
+                ' Checked starts False, so a stored False raises no CheckedChanged; the handler is
+                ' called here so that the country code and length boxes follow the flag.
                 If dr("PrependCode").ToString <> "" Then
                     chkPreCntrycode.Checked = dr("PrependCode")
                 End If
+                chkPreCntrycode_CheckedChanged(chkPreCntrycode, EventArgs.Empty)
                 txtCountryCode.Text = dr("CountryCode")
                 txtPhoneLen.Text = dr("PhoneLength")
             End If
@@ -147,6 +148,7 @@ Public Class frmSettings1
     ''' web timeout becomes 5000 here but 0 on load.
     ''' </summary>
     Private Sub savetool1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles savetool1.Click
+        Dim tr As OleDb.OleDbTransaction = Nothing
         Try
             Dim strid As String
             strid = Trim(txtdelay.Text)
@@ -176,12 +178,14 @@ Public Class frmSettings1
             If strid = "" Then
                 txtWebTimeout.Text = 5000
             End If
-            ' The delete runs before the insert so the table ends with one row.
-            com = New OleDb.OleDbCommand("delete from settings1", con)
+            ' The delete runs before the insert so the table ends with one row. Both run in one
+            ' transaction, so a failed insert keeps the stored row.
+            tr = con.BeginTransaction()
+            com = New OleDb.OleDbCommand("delete from settings1", con, tr)
             com.ExecuteNonQuery()
             ' OleDb binds "?" by position and ignores the "@" names. The 19 parameters below must
             ' follow the table's column order.
-            com1 = New OleDb.OleDbCommand("insert into settings1 values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", con)
+            com1 = New OleDb.OleDbCommand("insert into settings1 values (?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?,?)", con, tr)
             com1.Parameters.AddWithValue("@rdelay", txtdelay.Text)
             com1.Parameters.AddWithValue("@sdelay", txtsdelay.Text)
             com1.Parameters.AddWithValue("@fpriority", cmbfpriority.Text)
@@ -194,7 +198,7 @@ Public Class frmSettings1
             com1.Parameters.AddWithValue("@mesreference", txtmesref.Text)
             com1.Parameters.AddWithValue("@statusreport", chkstatus.Checked)
             ' An empty selection makes Convert.ToInt32 throw, which skips the insert and goes to
-            ' the Catch.
+            ' the Catch, where the delete is rolled back.
             com1.Parameters.AddWithValue("@DisplayMsg", Convert.ToInt32(cmbDisplyMsg.Text))
             ' Val reads leading digits and never throws. For example, "15abc" gives 15 and "abc"
             ' gives 0.
@@ -206,6 +210,8 @@ Public Class frmSettings1
             com1.Parameters.AddWithValue("@CountryCode", txtCountryCode.Text)
             com1.Parameters.AddWithValue("@PhoneLength", txtPhoneLen.Text)
             com1.ExecuteNonQuery()
+            tr.Commit()
+            tr = Nothing
 
             ' These shared fields are read by the running program, so the new values apply without
             ' a restart.
@@ -243,12 +249,15 @@ Public Class frmSettings1
                 webTimeout = 3000
             End If
         Catch ex As Exception
+            If tr IsNot Nothing Then tr.Rollback()
             FailCount = 100
             InCount = 100
             SentCount = 100
             OutCount = 100
             AutoReplyCount = 100
             webTimeout = 5000
+            MsgBox(ex.Message, , "Error")
+            Exit Sub
         End Try
         MsgBox("Record Saved.", , "Save")
     End Sub

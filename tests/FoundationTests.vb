@@ -53,6 +53,12 @@ Public Class FoundationTests
                    Assert.Equal("7", UI.Ctl(Of TextBox)(f, "txtsmscounter").Text)
                    Assert.True(f.chkPreCntrycode.Checked)
                    Assert.Equal("44", UI.Ctl(Of TextBox)(f, "txtCountryCode").Text)
+                   ' A save that fails keeps the stored row and does not report success.
+                   f.cmbDisplyMsg.SelectedIndex = -1
+                   UI.Messages.Clear()
+                   f.savetool1.PerformClick()
+                   Assert.DoesNotContain("Record Saved.", UI.Messages)
+                   Assert.Equal(1, UI.Count("settings1", "smscounter=7"))
                End Sub)
     End Sub
 
