@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Threading
 
 ''' <summary>
-''' Jobs 22, 24 and 27: the one worker of auto-reply, forwarder and subscriptions. Each pass takes
+''' The one worker of auto-reply, forwarder and subscriptions. Each pass takes
 ''' the 'New' Received rows, answers or forwards them, and marks them 'Read'. Keywords are matched
 ''' against the message's first word, ignoring case.
 ''' </summary>
@@ -108,7 +108,7 @@ Public Class AutoReply
     End Sub
 
     ''' <summary>
-    ''' Job 27: "SubKeyword category" subscribes mob and gives SubReply, "UnsubKeyword category"
+    ''' "SubKeyword category" subscribes mob and gives SubReply, "UnsubKeyword category"
     ''' unsubscribes and gives UnsubReply. Any other message, and a category not in subcategory,
     ''' gives Nothing: the message goes on to the auto-reply and forward rules.
     ''' </summary>
@@ -125,7 +125,7 @@ Public Class AutoReply
     End Function
 
     ''' <summary>
-    ''' Job 22: the Not Allowed Message for a sender the allowed rules turn away; else the reply of
+    ''' The Not Allowed Message for a sender the allowed rules turn away; else the reply of
     ''' the mobile keyword of this number, else of the keyword, else DefaultReply ("" for none).
     ''' </summary>
     Public Function ReplyFor(ByVal mob As String, ByVal msg As String) As String
@@ -152,7 +152,7 @@ Public Class AutoReply
     End Function
 
     ''' <summary>
-    ''' Job 24: the numbers a message is forwarded to: the ForwardTo lists (comma separated) of its
+    ''' The numbers a message is forwarded to: the ForwardTo lists (comma separated) of its
     ''' sender in forward and of its first word in keywordforward; none when the forward allowed
     ''' rules turn the sender away.
     ''' </summary>

@@ -3,7 +3,7 @@ Imports System.Net
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Job 30: sends a key to the licence server; only the answer "VALID" stores it and registers
+''' Sends a key to the licence server; only the answer "VALID" stores it and registers
 ''' the program.
 ''' </summary>
 Public Class Dialog
@@ -64,7 +64,7 @@ Public Module Registration
     End Function
 
     ''' <summary>
-    ''' Job 1: a stored key counts only while the licence server still accepts it.
+    ''' A stored key counts only while the licence server still accepts it.
     ''' </summary>
     Public Function ReadRegistration() As Boolean
         Dim key As Object

@@ -2,7 +2,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Job 16: every second, queues each file of the folder (name without extension = mobile number,
+''' Every second, queues each file of the folder (name without extension = mobile number,
 ''' text = message) and deletes it, until dOutFlag is set.
 ''' </summary>
 Public Class DirOutboxClass

@@ -3,7 +3,7 @@ Imports System.Net
 Imports System.Threading
 
 ''' <summary>
-''' Job 28: an HttpListener that takes ?username=&amp;password=&amp;mobileno=&amp;message= from the
+''' An HttpListener that takes ?username=&amp;password=&amp;mobileno=&amp;message= from the
 ''' httpusers users and queues the message at priority 1, at once or, when QueueHttpMessage,
 ''' through ArrayListRequestQueue and thrProcessQ.
 ''' </summary>

@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Threading
 
 ''' <summary>
-''' Job 17: every second, writes each Received row numbered above dirsettings' LastInboxNo as a
+''' Every second, writes each Received row numbered above dirsettings' LastInboxNo as a
 ''' file named by its mobile number (GenerateSMS), then stores the last number written, until
 ''' InboxDirFlag is set.
 ''' </summary>

@@ -41,7 +41,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Job 1: connects, loads the settings into the shared globals, refreshes the folder counts and
+    ''' Connects, loads the settings into the shared globals, refreshes the folder counts and
     ''' starts the caption timer.
     ''' </summary>
     Private Sub MDIParent_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
@@ -125,7 +125,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Job 5: empties one folder's table after a Yes.
+    ''' Empties one folder's table after a Yes.
     ''' </summary>
     Private Sub DeleteAll(ByVal table As String, ByVal folder As String)
         Try
@@ -173,7 +173,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Job 8: ScheduleThread runs until scheduleflag is set.
+    ''' ScheduleThread runs until scheduleflag is set.
     ''' </summary>
     Private Sub mnustartsch_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnustartsch.Click, startschtool.Click
         scheduleflag = False
@@ -200,7 +200,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Job 9: while on, each Timer1 tick puts the failed messages back into outbox.
+    ''' While on, each Timer1 tick puts the failed messages back into outbox.
     ''' </summary>
     Private Sub StartResend_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles StartResend.Click
         startrsnd = True
@@ -271,7 +271,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Job 14: ReadInbox polls InURL until incomingflag is set.
+    ''' ReadInbox polls InURL until incomingflag is set.
     ''' </summary>
     Private Sub mnustartincoming_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnustartincoming.Click
         incomingflag = False
@@ -352,7 +352,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Jobs 22 and 24: one AutoReply thread serves both rule sets and runs while either is on.
+    ''' One AutoReply thread serves both rule sets and runs while either is on.
     ''' </summary>
     Private Sub StartAutoReplyThread()
         If thrAutoreply(0) Is Nothing OrElse Not thrAutoreply(0).IsAlive Then
@@ -498,7 +498,7 @@ Partial Public Class MDIParent
     End Sub
 
     ''' <summary>
-    ''' Job 32: every worker stops by its flag, then the connections close and the program ends.
+    ''' Every worker stops by its flag, then the connections close and the program ends.
     ''' </summary>
     Private Sub mnuexit_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles mnuexit.Click
         scheduleflag = True

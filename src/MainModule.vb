@@ -671,7 +671,7 @@ Module MainModule
         End If
     End Sub
     ''' <summary>
-    ''' Job 1: loads the settings1 and settings rows into the globals that frmSettings1 and
+    ''' Loads the settings1 and settings rows into the globals that frmSettings1 and
     ''' frmSettings set when they save. Empty values take the defaults that frmSettings1 uses.
     ''' </summary>
     Public Sub LoadSettings()
@@ -721,7 +721,7 @@ Module MainModule
         dr.Close()
     End Sub
     ''' <summary>
-    ''' Job 9: puts the failed messages (all, or the one numbered autono) back into outbox as
+    ''' Puts the failed messages (all, or the one numbered autono) back into outbox as
     ''' Pending and removes them from notsend.
     ''' </summary>
     Public Sub ResendFailed(Optional ByVal autono As Integer = -1)

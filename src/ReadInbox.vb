@@ -4,7 +4,7 @@ Imports System.Threading
 Imports System.Web
 
 ''' <summary>
-''' Job 14: polls InURL every InDelay ms for the messages after the first InLastCount, each a
+''' Polls InURL every InDelay ms for the messages after the first InLastCount, each a
 ''' "number TAB text" line, and stores them in Received as 'New', until incomingflag.
 ''' </summary>
 Public Class ReadInbox

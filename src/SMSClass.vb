@@ -3,7 +3,7 @@ Imports System.IO.Ports
 Imports System.Threading
 
 ''' <summary>
-''' Job 12: one GSM modem channel in PDU mode. Run (on thrSMSCall(Channel)) sends the Pending
+''' One GSM modem channel in PDU mode. Run (on thrSMSCall(Channel)) sends the Pending
 ''' outbox rows of this channel or 'Any', highest Priority first, and every rdelay moves the
 ''' messages stored on the SIM into Received, until SMSflag(Channel) is True.
 ''' </summary>

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.Threading
 
 ''' <summary>
-''' Job 8: about once a second, moves the due schedulesms rows to outbox, until scheduleflag.
+''' About once a second, moves the due schedulesms rows to outbox, until scheduleflag.
 ''' </summary>
 Public Class ScheduleThread
     Dim tcon1 As New OleDbConnection(ConStr)

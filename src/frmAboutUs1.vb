@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 31: the program's name and version, and whether it is registered.
+''' The program's name and version, and whether it is registered.
 ''' </summary>
 Public Class frmAboutUs1
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: sends a USSD code on a running channel and shows the network's answer.
+''' Sends a USSD code on a running channel and shows the network's answer.
 ''' </summary>
 Public Class frmCheckBalance
     Inherits frmModemTool

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Job 6: queues a text to typed numbers, a group's or picked contacts' numbers, at once or at a
+''' Queues a text to typed numbers, a group's or picked contacts' numbers, at once or at a
 ''' scheduled time.
 ''' </summary>
 Public Class frmCompose

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: deletes the messages stored on a running channel's SIM.
+''' Deletes the messages stored on a running channel's SIM.
 ''' </summary>
 Public Class frmDeleteFromSIM
     Inherits frmModemTool

@@ -2,7 +2,7 @@ Imports System.Data.OleDb
 Imports System.IO.Ports
 
 ''' <summary>
-''' Job 12: probes the serial ports (AT, AT+CGSN, AT+CSQ) and keeps the modems found in `ports`.
+''' Probes the serial ports (AT, AT+CGSN, AT+CSQ) and keeps the modems found in `ports`.
 ''' </summary>
 Public Class frmDetectDevices
     Inherits System.Windows.Forms.Form

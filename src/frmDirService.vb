@@ -1,7 +1,7 @@
 Imports System.IO
 
 ''' <summary>
-''' Base of the folder services (jobs 16, 17): the folder's dirsettings column, Save, Start and
+''' Base of the folder services: the folder's dirsettings column, Save, Start and
 ''' Stop. Start refuses a folder that does not exist.
 ''' </summary>
 Public MustInherit Class frmDirService

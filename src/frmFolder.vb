@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Base of the folder forms (job 4): the newest rows of one table, at most MaxRows of them, and
+''' Base of the folder forms: the newest rows of one table, at most MaxRows of them, and
 ''' Delete for the selected row. Subclasses add their own buttons to ToolStrip1.
 ''' </summary>
 Public Class frmFolder

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 28: the listener's port (httpsettings) and its Start and Stop.
+''' The listener's port (httpsettings) and its Start and Stop.
 ''' </summary>
 Public Class frmHttpSettings
     Inherits frmRowSettings

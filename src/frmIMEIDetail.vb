@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Job 13: the daily sent counts (`imeicount`) of a running channel's modem.
+''' The daily sent counts (`imeicount`) of a running channel's modem.
 ''' </summary>
 Public Class frmIMEIDetail
     Inherits frmModemTool

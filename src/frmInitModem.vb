@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: sends an init string to a running channel's modem and shows the answer.
+''' Sends an init string to a running channel's modem and shows the answer.
 ''' </summary>
 Public Class frmInitModem
     Inherits frmModemTool

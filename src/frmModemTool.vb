@@ -1,5 +1,5 @@
 ''' <summary>
-''' Base of the modem tool forms (job 13): a running channel to choose, an optional input, a
+''' Base of the modem tool forms: a running channel to choose, an optional input, a
 ''' button and the answer. Act runs on the chosen channel; none chosen is refused.
 ''' </summary>
 Public MustInherit Class frmModemTool

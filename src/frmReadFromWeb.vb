@@ -1,7 +1,7 @@
 Imports System.Threading
 
 ''' <summary>
-''' Job 15: edits webinbox and starts/stops one WebRead thread per row (slot i of objWebRead and
+''' Edits webinbox and starts/stops one WebRead thread per row (slot i of objWebRead and
 ''' thrWebRead runs row WebRow(i)).
 ''' </summary>
 Public Class frmReadFromWeb

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 10: the gateway row of `settings`. URL and InURL are templates: &lt;username&gt;, &lt;password&gt;,
+''' The gateway row of `settings`. URL and InURL are templates: &lt;username&gt;, &lt;password&gt;,
 ''' &lt;mobileno&gt;, &lt;message&gt; (send) and &lt;username&gt;, &lt;password&gt;, &lt;lastcount&gt; (incoming).
 ''' </summary>
 Public Class frmSettings

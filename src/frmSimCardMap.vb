@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 13: maps a detected modem's IMEI to its SIM's mobile number, shown by SMSClass as MobNo.
+''' Maps a detected modem's IMEI to its SIM's mobile number, shown by SMSClass as MobNo.
 ''' </summary>
 Public Class frmSimCardMap
     Inherits frmTableEdit

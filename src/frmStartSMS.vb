@@ -1,5 +1,5 @@
 ''' <summary>
-''' Job 12 (SMS Detail): starts and stops one SMSClass thread per `ports` row and shows each
+''' SMS Detail: starts and stops one SMSClass thread per `ports` row and shows each
 ''' channel's state; the selected channel's log below.
 ''' </summary>
 Public Class frmStartSMS

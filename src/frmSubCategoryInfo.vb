@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Job 25: the subscribers of the chosen category; Delete removes the selected one.
+''' The subscribers of the chosen category; Delete removes the selected one.
 ''' </summary>
 Public Class frmSubCategoryInfo
     Inherits System.Windows.Forms.Form

@@ -1,7 +1,7 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' Job 26: queues the text once to every subscriber of the chosen category.
+''' Queues the text once to every subscriber of the chosen category.
 ''' </summary>
 Public Class frmSubCompose
     Inherits System.Windows.Forms.Form

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 19 to 27: auto-reply, forwarder and subscriptions, driven through MDIParent.
+''' Auto-reply, forwarder and subscriptions, driven through MDIParent.
 ''' </summary>
 Public Class AutoReplyTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 2, 3 and 7 (the plain table-editing forms) and the rules of their base form.
+''' The plain table-editing forms (contacts, groups, templates) and the rules of their base form.
 ''' </summary>
 Public Class ContactTests
 

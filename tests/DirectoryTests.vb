@@ -1,7 +1,7 @@
 Imports Microsoft.Win32
 
 ''' <summary>
-''' Jobs 16, 17, 30 and 31, driven through MDIParent.
+''' Outbox from and inbox to a directory, registration and About Us, driven through MDIParent.
 ''' </summary>
 Public Class DirectoryTests
 

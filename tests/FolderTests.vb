@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 4, 6, 8 and 9 (folders, compose, scheduler, resend), driven through MDIParent.
+''' Folders, compose, scheduler and resend, driven through MDIParent.
 ''' </summary>
 Public Class FolderTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 1, 5, 11, 18 and 32, driven through MDIParent.
+''' Start, emptying a folder, Settings, Not Allowed Message and Exit, driven through MDIParent.
 ''' </summary>
 Public Class FoundationTests
 

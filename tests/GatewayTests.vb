@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 10, 14 and 15 against the gateway stand-in that stubs/test starts (user demo, password
+''' Gateway settings, incoming messages and outbox from the web against the gateway stand-in that stubs/test starts (user demo, password
 ''' secret, folder GATEWAY_DIR).
 ''' </summary>
 Public Class GatewayTests

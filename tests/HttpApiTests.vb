@@ -2,7 +2,7 @@ Imports System.Net
 Imports System.Net.Sockets
 
 ''' <summary>
-''' Job 28 (HTTP API), driven through MDIParent.
+''' The HTTP API, driven through MDIParent.
 ''' </summary>
 Public Class HttpApiTests
 

@@ -1,5 +1,5 @@
 ''' <summary>
-''' Jobs 12 and 13 and job 1's AutoStart, over the two stand-in modems that stubs/test starts on
+''' Modem channels, the modem tools and AutoStart, over the two stand-in modems that stubs/test starts on
 ''' /dev/ttyUSB0 and /dev/ttyUSB1 (folders /tmp/dalsatra-modem/0 and 1).
 ''' </summary>
 Public Class ModemTests
