@@ -4,7 +4,7 @@ Public Class frmNotAllowedMessage
     Dim i, j, k, count, rec As Integer
     Dim col As ColumnHeader
     Dim li As ListViewItem
-    Dim context, oldfname, oldmobno As String
+    Dim context, oldautono, oldmessage As String
     Dim exist, first As Boolean
 
     Private Sub EnableButton()
@@ -78,10 +78,10 @@ Public Class frmNotAllowedMessage
             MsgBox(ex.Message & ControlChars.CrLf & ex.StackTrace, MsgBoxStyle.OkOnly, "Error")
         End Try
     End Sub
-    Private Sub txtname_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtautono.Validated
+    Private Sub txtautono_Validated(ByVal sender As Object, ByVal e As System.EventArgs) Handles txtautono.Validated
         txtautono.Text = StrConv(txtautono.Text, VbStrConv.ProperCase)
     End Sub
-    Private Sub txtmobileno_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtmessage.KeyPress
+    Private Sub txtmessage_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles txtmessage.KeyPress
     End Sub
     Private Sub addtool1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles addtool1.Click
         EnableText()
@@ -97,10 +97,7 @@ Public Class frmNotAllowedMessage
         If dr.Read = True Then
             MsgBox("Message already Exist.", MsgBoxStyle.OkOnly, "Exist")
             exist = True
-            GoTo gt
-        Else
         End If
-gt:
         dr.Close()
     End Sub
     Private Sub savetool1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles savetool1.Click
@@ -109,7 +106,6 @@ gt:
                 MsgBox("Please Enter Message.", vbOKOnly + vbInformation, "Cann't Empty")
                 txtmessage.Focus()
                 Exit Sub
-            Else
             End If
             If context <> "Edit" Then
                 exist = False
@@ -143,8 +139,8 @@ gt:
             context = "Edit"
             DisableButton()
             EnableText()
-            oldfname = txtautono.Text
-            oldmobno = txtmessage.Text
+            oldautono = txtautono.Text
+            oldmessage = txtmessage.Text
             txtautono.Focus()
         End If
     End Sub
@@ -154,9 +150,8 @@ gt:
     Private Sub DeleteRecord()
         Try
             If Me.txtautono.Text <> "" Then
-                Dim nRes As String = CStr(MessageBox.Show("Really  want to Delete This Record?", "Delete", MessageBoxButtons.YesNo, _
-                        MessageBoxIcon.Question))
-                If nRes = vbYes Then
+                If MessageBox.Show("Really  want to Delete This Record?", "Delete", MessageBoxButtons.YesNo, _
+                        MessageBoxIcon.Question) = DialogResult.Yes Then
                     com = New OleDbCommand("delete from notallowedmessage where recordno=?", con)
                     com.Parameters.AddWithValue("@recordno", CInt(txtautono.Text))
                     com.ExecuteNonQuery()
