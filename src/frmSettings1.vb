@@ -24,13 +24,13 @@ Public Class frmSettings1
     ''' </summary>
     Private Sub FillValidity()
         cmbvalidity.Items.Clear()
-        cmbvalidity.Items.Add(255 & ":" & ENUM_TP_VALID_PERIOD.Maximum.ToString)
-        cmbvalidity.Items.Add(167 & ":" & ENUM_TP_VALID_PERIOD.OneDay.ToString)
-        cmbvalidity.Items.Add(11 & ":" & ENUM_TP_VALID_PERIOD.OneHour.ToString)
-        cmbvalidity.Items.Add(196 & ":" & ENUM_TP_VALID_PERIOD.OneWeek.ToString)
-        cmbvalidity.Items.Add(71 & ":" & ENUM_TP_VALID_PERIOD.SixHours.ToString)
-        cmbvalidity.Items.Add(29 & ":" & ENUM_TP_VALID_PERIOD.ThreeHours.ToString)
-        cmbvalidity.Items.Add(143 & ":" & ENUM_TP_VALID_PERIOD.TwelveHours.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.Maximum & ":" & ENUM_TP_VALID_PERIOD.Maximum.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.OneDay & ":" & ENUM_TP_VALID_PERIOD.OneDay.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.OneHour & ":" & ENUM_TP_VALID_PERIOD.OneHour.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.OneWeek & ":" & ENUM_TP_VALID_PERIOD.OneWeek.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.SixHours & ":" & ENUM_TP_VALID_PERIOD.SixHours.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.ThreeHours & ":" & ENUM_TP_VALID_PERIOD.ThreeHours.ToString)
+        cmbvalidity.Items.Add(ENUM_TP_VALID_PERIOD.TwelveHours & ":" & ENUM_TP_VALID_PERIOD.TwelveHours.ToString)
         cmbvalidity.SelectedIndex = 0
     End Sub
 
@@ -150,17 +150,13 @@ Public Class frmSettings1
     Private Sub savetool1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles savetool1.Click
         Dim tr As OleDb.OleDbTransaction = Nothing
         Try
-            Dim strid As String
-            strid = Trim(txtdelay.Text)
-            If strid = "" Then
+            If Trim(txtdelay.Text) = "" Then
                 txtdelay.Text = 500
             End If
-            strid = Trim(txtsdelay.Text)
-            If strid = "" Then
+            If Trim(txtsdelay.Text) = "" Then
                 txtsdelay.Text = 0
             End If
-            strid = Trim(txtsmscounter.Text)
-            If strid = "" Then
+            If Trim(txtsmscounter.Text) = "" Then
                 txtsmscounter.Text = 0
             End If
             If cmbfpriority.Text = "" Then
@@ -170,12 +166,10 @@ Public Class frmSettings1
                 cmbapriority.Text = 1
             End If
 
-            strid = Trim(txtATimeout.Text)
-            If strid = "" Then
+            If Trim(txtATimeout.Text) = "" Then
                 txtATimeout.Text = 0
             End If
-            strid = Trim(txtWebTimeout.Text)
-            If strid = "" Then
+            If Trim(txtWebTimeout.Text) = "" Then
                 txtWebTimeout.Text = 5000
             End If
             ' The delete runs before the insert so the table ends with one row. Both run in one
@@ -230,22 +224,22 @@ Public Class frmSettings1
             FailCount = CInt(cmbDisplyMsg.Text)
             AutoReplyCount = CInt(cmbDisplyMsg.Text)
             webTimeout = txtWebTimeout.Text
-            If FailCount = 0 Or FailCount = 0 Then
+            If FailCount = 0 Then
                 FailCount = 100
             End If
-            If InCount = 0 Or InCount = 0 Then
+            If InCount = 0 Then
                 InCount = 100
             End If
-            If SentCount = 0 Or SentCount = 0 Then
+            If SentCount = 0 Then
                 SentCount = 100
             End If
-            If OutCount = 0 Or OutCount = 0 Then
+            If OutCount = 0 Then
                 OutCount = 100
             End If
-            If AutoReplyCount = 0 Or AutoReplyCount = 0 Then
+            If AutoReplyCount = 0 Then
                 AutoReplyCount = 100
             End If
-            If webTimeout = 0 Or webTimeout = 0 Then
+            If webTimeout = 0 Then
                 webTimeout = 3000
             End If
         Catch ex As Exception
@@ -266,7 +260,7 @@ Public Class frmSettings1
     ''' The country code and phone length are editable only while prepending is on.
     ''' </summary>
     Private Sub chkPreCntrycode_CheckedChanged(sender As Object, e As EventArgs) Handles chkPreCntrycode.CheckedChanged
-        If CBool(chkPreCntrycode.Checked) = True Then
+        If chkPreCntrycode.Checked = True Then
             txtCountryCode.Enabled = True
             txtPhoneLen.Enabled = True
         Else
