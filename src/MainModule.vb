@@ -348,26 +348,24 @@ Module MainModule
     ''' "919876543210". Input of 10 characters or fewer is kept whole.
     ''' </summary>
     Public Function Add91(ByVal mobno As String) As String
-        Dim s, k As String
-        s = mobno
-        If s.Length > 10 Then
-            k = s.Substring(s.Length - 10)
+        Dim k As String
+        If mobno.Length > 10 Then
+            k = mobno.Substring(mobno.Length - 10)
         Else
-            k = s
+            k = mobno
         End If
         k = "91" & k
         Return k
     End Function
     Public Function PrependCntryCode(ByVal mobno As String) As String
-        Dim s, k As String
-        s = mobno
+        Dim k As String
         ' PhoneLen is a string, converted implicitly for the length comparison, so it must hold an
         ' integer. Example: with PhoneLen "10" and CountryCodes "44", "0123456789012" becomes
         ' "443456789012".
-        If s.Length > PhoneLen Then
-            k = s.Substring(s.Length - PhoneLen)
+        If mobno.Length > PhoneLen Then
+            k = mobno.Substring(mobno.Length - PhoneLen)
         Else
-            k = s
+            k = mobno
         End If
         k = CountryCodes & k
         Return k
@@ -525,8 +523,6 @@ Module MainModule
 
     Dim count As Integer = 1
     Public Sub Generate(ByVal path As String, ByVal fname As String, ByVal message As String)
-        Dim s As String
-        s = fname
         Dim count As Integer = 0
         If isRegisteredUser = False Then
             If message.Length > 130 Then
@@ -540,12 +536,12 @@ Module MainModule
         ' path is joined directly to the name, so it must end with a directory separator. If
         ' name.txt exists, name_1.txt, name_2.txt and so on are tried until a free name is found,
         ' so earlier files are never overwritten.
-        If fileexist(path & s & ".txt") = True Then
+        If fileexist(path & fname & ".txt") = True Then
             count = count + 1
             flg = False
             While flg = False
-                If fileexist(path & s & "_" & count & ".txt") = False Then
-                    Dim Stream As New StreamWriter(path & s & "_" & count & ".txt")
+                If fileexist(path & fname & "_" & count & ".txt") = False Then
+                    Dim Stream As New StreamWriter(path & fname & "_" & count & ".txt")
                     Stream.Write(message)
                     flg = True
                     Stream.Close()
@@ -554,7 +550,7 @@ Module MainModule
                 End If
             End While
         Else
-            Dim Stream As New StreamWriter(path & s & ".txt")
+            Dim Stream As New StreamWriter(path & fname & ".txt")
             Stream.Write(message)
             Stream.Close()
         End If
@@ -607,7 +603,6 @@ Module MainModule
         s = s.Replace(vbCrLf, "")
         Return s
     End Function
-    Private mobstr As String
     ''' <summary>
     ''' Hands out the next autono for a table. The first call per table reads the highest autono
     ''' through con and adds 1, so an empty table gives 1. Later calls only add 1 to the cached
